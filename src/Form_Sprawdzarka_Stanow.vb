@@ -63,6 +63,7 @@ Public Class Form_Sprawdzarka_Stanow
         ' designer's checked defaults.
         ToolStripMenuItem_AutoSzukanie.Checked = IIf(Rejestr_Odczytaj(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "Auto_Szukanie") = "True", True, False)
         ToolStripMenuItem_TopMost.Checked = IIf(Rejestr_Odczytaj(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "TopMost") = "True", True, False)
+        Me.TopMost = ToolStripMenuItem_TopMost.Checked
         ToolStripMenuItem_Zerowe.Checked = IIf(Rejestr_Odczytaj(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "Zerowe") = "True", True, False)
         ToolStripMenuItem_SykajWTekscie.Checked = IIf(Rejestr_Odczytaj(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "Szukaj_Od_Poczatku") = "True", True, False)
         ' Unknown or empty codes fall to Polish. The value is written back, and the search it
@@ -346,7 +347,7 @@ Public Class Form_Sprawdzarka_Stanow
     End Sub
 
     Private Sub ToolStripMenuItem_TopMost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_TopMost.Click
-        ' The window state follows the item even during Load. Only the registry write is skipped.
+        ' The window state follows the item; Load sets it from the restored item.
         Me.TopMost = ToolStripMenuItem_TopMost.Checked
         If _Load = True Then Exit Sub
         Rejestr_Zapisz(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "TopMost", ToolStripMenuItem_TopMost.Checked)

@@ -10,8 +10,8 @@ Public MustInherit Class Pomocnik
     Public Sub New()
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(Klucz, False)
         Ustal_Connection(New Form)
-        Tabela_WykonajPolecenie("DELETE FROM dbo.JK_Operatorzy WHERE Operator <> 'ADMIN'", True)
-        Tabela_WykonajPolecenie("UPDATE dbo.JK_Operatorzy SET Haslo = 'ADMIN'", True)
+        Tabela_Zapytanie(True, "DELETE FROM dbo.JK_Operatorzy WHERE Operator <> ?", "ADMIN")
+        Tabela_Zapytanie(True, "UPDATE dbo.JK_Operatorzy SET Haslo = ?", "ADMIN")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -92,6 +92,6 @@ Public MustInherit Class Pomocnik
     ''' The texts of one grid column, row by row.
     ''' </summary>
     Public Shared Function Kolumna(ByVal F As Form_Sprawdzarka_Stanow, ByVal Nazwa As String) As String()
-        Return F.DGV.Rows.Cast(Of DataGridViewRow).Select(Function(W) W.Cells(Nazwa).Value & "").ToArray()
+        Return F.DGV.Rows.Cast(Of DataGridViewRow).Select(Function(W) Convert.ToString(W.Cells(Nazwa).Value)).ToArray()
     End Function
 End Class
