@@ -10,7 +10,7 @@ if ! odbcinst -q -d -n "PostgreSQL Unicode" >/dev/null 2>&1; then
     odbcinst -i -d -f /tmp/psqlodbc.ini
 fi
 su postgres -c "psql -q -v ON_ERROR_STOP=1" <<SQL
-DROP DATABASE IF EXISTS sprawdzarka;
+DROP DATABASE IF EXISTS sprawdzarka WITH (FORCE);
 DROP ROLE IF EXISTS sprawdzarka;
 CREATE ROLE sprawdzarka LOGIN PASSWORD 'sprawdzarka';
 CREATE DATABASE sprawdzarka OWNER sprawdzarka ENCODING 'UTF8' TEMPLATE template0;

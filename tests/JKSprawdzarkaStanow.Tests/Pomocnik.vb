@@ -29,7 +29,12 @@ Public MustInherit Class Pomocnik
                                    Dim Okno = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(O) O.Visible)
                                    If Okno Is Nothing Then Return
                                    Zegar.Stop()
-                                   Akcja(Okno)
+                                   Try
+                                       Akcja(Okno)
+                                   Catch
+                                       Okno.Close()
+                                       Throw
+                                   End Try
                                End Sub
         Zegar.Start()
     End Sub
