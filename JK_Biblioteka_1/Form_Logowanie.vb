@@ -23,6 +23,7 @@ Public Class Form_Logowanie
         If Tabela.Rows.Count = 0 Then
             Label_Komunikat.Text = "Błędny operator lub hasło."
             TextBox_Haslo.SelectAll()
+            TextBox_Haslo.Focus()
             Return
         End If
         Dim Wiersz = Tabela.Rows(0)
