@@ -11,5 +11,5 @@ if [ -z "${DISPLAY:-}" ]; then
     export DISPLAY=:97
     sleep 1
 fi
-MONO_IOMAP=all timeout 900 mono "$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
+MONO_IOMAP=all timeout 900 mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
     tests/JKSprawdzarkaStanow.Tests/bin/Debug/net48/JKSprawdzarkaStanow.Tests.dll -parallel none
