@@ -19,7 +19,7 @@ Public Class Form_Logowanie
     End Sub
 
     Private Sub Button_OK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_OK.Click
-        Dim Tabela = Tabela_Zapytanie(True, "SELECT * FROM dbo.JK_Operatorzy WHERE UPPER(Operator) = UPPER(?) AND Haslo = ?", TextBox_Operator.Text.Trim, TextBox_Haslo.Text)
+        Dim Tabela = Operator_Z_Haslem(TextBox_Operator.Text.Trim, TextBox_Haslo.Text)
         If Tabela.Rows.Count = 0 Then
             Label_Komunikat.Text = "Błędny operator lub hasło."
             TextBox_Haslo.SelectAll()

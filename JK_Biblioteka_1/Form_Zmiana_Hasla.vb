@@ -24,7 +24,7 @@ Public Class Form_Zmiana_Hasla
     Private Sub Button_OK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_OK.Click
         If TextBox_Nowe.Text <> TextBox_Powtorz.Text Then
             Label_Komunikat.Text = "Nowe hasło i jego powtórzenie różnią się."
-        ElseIf Tabela_Zapytanie(True, "SELECT Operator FROM dbo.JK_Operatorzy WHERE UPPER(Operator) = UPPER(?) AND Haslo = ?", _Operator, TextBox_Stare.Text).Rows.Count = 0 Then
+        ElseIf Operator_Z_Haslem(_Operator, TextBox_Stare.Text).Rows.Count = 0 Then
             Label_Komunikat.Text = "Błędne stare hasło."
         Else
             Tabela_Zapytanie(True, "UPDATE dbo.JK_Operatorzy SET Haslo = ? WHERE UPPER(Operator) = UPPER(?)", TextBox_Nowe.Text, _Operator)

@@ -63,6 +63,14 @@ Public Module JK_Funkcje
         Return Tabela
     End Function
 
+    ''' <summary>
+    ''' The operators table's row of the operator (any case) whose password this is; no row where
+    ''' the pair is wrong.
+    ''' </summary>
+    Friend Function Operator_Z_Haslem(ByVal _Operator As String, ByVal _Haslo As String) As DataTable
+        Return Tabela_Zapytanie(True, "SELECT * FROM dbo.JK_Operatorzy WHERE UPPER(Operator) = UPPER(?) AND Haslo = ?", _Operator, _Haslo)
+    End Function
+
     Public Function JK_MAX(ByVal _A As Object, ByVal _B As Object) As Double
         Return Math.Max(Val(_A & ""), Val(_B & ""))
     End Function

@@ -23,8 +23,8 @@ CREATE VIEW sys.objects AS
 CREATE FUNCTION object_id(nazwa text) RETURNS int LANGUAGE sql STABLE AS
     $$ SELECT to_regproc(lower(replace(replace(nazwa, '[', ''), ']', '')))::oid::int $$;
 
--- Availability (quantity less reservations, truncated to whole units as the int columns of the
--- T-SQL do) from the newest stock row on or before p_data, per product and warehouse.
+-- Availability (quantity less reservations) from the newest stock row on or before p_data, per
+-- product and warehouse; JK_Szukaj truncates it to whole units, as the T-SQL's int columns do.
 CREATE FUNCTION dbo.JK_Dostepne_not_MAG(p_data varchar, p_mag_id int)
 RETURNS TABLE (Twr_TwrId int, Mag_MagId int, Twr_Kod varchar, TwI_Dostepne numeric, Mag_Symbol varchar)
 LANGUAGE sql STABLE AS $$
