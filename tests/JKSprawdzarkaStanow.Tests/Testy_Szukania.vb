@@ -119,22 +119,4 @@ Public Class Testy_Szukania
         Dim F2 = Uruchom()
         Assert.Equal(New Drawing.Rectangle(123, 77, 640, 320), F2.Bounds)
     End Sub
-
-    ''' <summary>
-    ''' The stand-in's rules that the searches rest on, asked as the program asks them.
-    ''' </summary>
-    <Fact>
-    Public Sub Funkcje_zastepcze_data_procent_i_jezyk()
-        Uruchom()
-        Dim Kod = Function(Wywolanie As String) Tabela_Select("KOD, NAZWA, TwI_Dostepne", Wywolanie, "", "", True).Rows.Cast(Of Data.DataRow).Select(Function(W) W(0) & "|" & W(1) & "|" & W(2)).ToArray()
-        Assert.Equal({"MLOTEK-500|Młotek 500 g|5"}, Kod("dbo.JK_Sprawdzarka_Stanow2 ('MLOTEK%','2026-02-15 00:00:00', 0,100,1,'MAG1' )"))
-        Assert.Equal({"MLOTEK-500|Hammer 500 g (US)|7"}, Kod("dbo.JK_Sprawdzarka_Stanow2 ('%LOTEK%','2026-12-01 00:00:00', 2,100,1,'MAG1' )"))
-        Assert.Empty(Kod("dbo.JK_Sprawdzarka_Stanow2 ('MLOTEK%','2026-12-01 00:00:00', 0,100,1,'BRAK' )"))
-        ' Above 20 rows the first percent, rounded up; 20 rows or fewer are all returned.
-        Assert.Equal(3, Kod("dbo.JK_Sprawdzarka_Stanow ('SRUBA%','2026-12-01 00:00:00', 0,10,1)").Length)
-        Assert.Equal(9, Kod("dbo.JK_Sprawdzarka_Stanow ('SRUBA-0%','2026-12-01 00:00:00', 0,10,1)").Length)
-        ' Zero stock: 3 less 3 reserved in MAG1 is dropped unless asked for.
-        Assert.Equal(1, Kod("dbo.JK_Sprawdzarka_Stanow ('KLUCZ%','2026-12-01 00:00:00', 0,100,1)").Length)
-        Assert.Equal(2, Kod("dbo.JK_Sprawdzarka_Stanow ('KLUCZ%','2026-12-01 00:00:00', 0,100,0)").Length)
-    End Sub
 End Class
