@@ -392,6 +392,7 @@ Public Class Form_Sprawdzarka_Stanow
     Private Sub ToolStripMenuItem_Haslo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_Haslo.Click
         Dim FZH As New Form_Zmiana_Hasla()
         FZH.ShowDialog(Me)
+        FZH.Dispose()
     End Sub
 
     ''' <summary>
@@ -526,5 +527,6 @@ Public Class Form_Sprawdzarka_Stanow
         F.Parametry.Add("Magazyn")
         F.Parametry.Add("EAN")
         F.ShowDialog(Me)
+        F.Dispose()
     End Sub
 End Class
