@@ -45,7 +45,7 @@ Partial Class Form_Sprawdzarka_Stanow
         Me.Label_Kod = New System.Windows.Forms.Label()
         Me.ContextMenuStrip_Konfiguracja = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ToolStripMenuItem_AutoSzukanie = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem_SykajWTekscie = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem_SzukajOdPoczatku = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem_Zerowe = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem_TopMost = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
@@ -218,7 +218,7 @@ Partial Class Form_Sprawdzarka_Stanow
         '
         'ContextMenuStrip_Konfiguracja
         '
-        Me.ContextMenuStrip_Konfiguracja.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem_AutoSzukanie, Me.ToolStripMenuItem_SykajWTekscie, Me.ToolStripMenuItem_Zerowe, Me.ToolStripMenuItem_TopMost, Me.ToolStripSeparator1, Me.ToolStripMenuItem_Jezyk, Me.ToolStripSeparator2, Me.ToolStripMenuItem_Haslo, Me.ToolStripMenuItem_Operatorzy})
+        Me.ContextMenuStrip_Konfiguracja.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem_AutoSzukanie, Me.ToolStripMenuItem_SzukajOdPoczatku, Me.ToolStripMenuItem_Zerowe, Me.ToolStripMenuItem_TopMost, Me.ToolStripSeparator1, Me.ToolStripMenuItem_Jezyk, Me.ToolStripSeparator2, Me.ToolStripMenuItem_Haslo, Me.ToolStripMenuItem_Operatorzy})
         Me.ContextMenuStrip_Konfiguracja.Name = "ContextMenuStrip_Konfiguracja"
         Me.ContextMenuStrip_Konfiguracja.ShowCheckMargin = True
         Me.ContextMenuStrip_Konfiguracja.ShowImageMargin = False
@@ -231,14 +231,14 @@ Partial Class Form_Sprawdzarka_Stanow
         Me.ToolStripMenuItem_AutoSzukanie.Size = New System.Drawing.Size(198, 22)
         Me.ToolStripMenuItem_AutoSzukanie.Text = "Automatyczne szukanie"
         '
-        'ToolStripMenuItem_SykajWTekscie
+        'ToolStripMenuItem_SzukajOdPoczatku
         '
-        Me.ToolStripMenuItem_SykajWTekscie.Checked = True
-        Me.ToolStripMenuItem_SykajWTekscie.CheckOnClick = True
-        Me.ToolStripMenuItem_SykajWTekscie.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.ToolStripMenuItem_SykajWTekscie.Name = "ToolStripMenuItem_SykajWTekscie"
-        Me.ToolStripMenuItem_SykajWTekscie.Size = New System.Drawing.Size(198, 22)
-        Me.ToolStripMenuItem_SykajWTekscie.Text = "Szukaj od początku"
+        Me.ToolStripMenuItem_SzukajOdPoczatku.Checked = True
+        Me.ToolStripMenuItem_SzukajOdPoczatku.CheckOnClick = True
+        Me.ToolStripMenuItem_SzukajOdPoczatku.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.ToolStripMenuItem_SzukajOdPoczatku.Name = "ToolStripMenuItem_SzukajOdPoczatku"
+        Me.ToolStripMenuItem_SzukajOdPoczatku.Size = New System.Drawing.Size(198, 22)
+        Me.ToolStripMenuItem_SzukajOdPoczatku.Text = "Szukaj od początku"
         '
         'ToolStripMenuItem_Zerowe
         '
@@ -375,7 +375,7 @@ Partial Class Form_Sprawdzarka_Stanow
     Friend WithEvents ToolStripMenuItem_AutoSzukanie As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem_Zerowe As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem_TopMost As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem_SykajWTekscie As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_SzukajOdPoczatku As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Timer_Opoznienie_Szukania As System.Windows.Forms.Timer
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuItem_Jezyk As System.Windows.Forms.ToolStripMenuItem

@@ -65,7 +65,7 @@ Public Class Form_Sprawdzarka_Stanow
         ToolStripMenuItem_TopMost.Checked = IIf(Rejestr_Odczytaj(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "TopMost") = "True", True, False)
         Me.TopMost = ToolStripMenuItem_TopMost.Checked
         ToolStripMenuItem_Zerowe.Checked = IIf(Rejestr_Odczytaj(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "Zerowe") = "True", True, False)
-        ToolStripMenuItem_SykajWTekscie.Checked = IIf(Rejestr_Odczytaj(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "Szukaj_Od_Poczatku") = "True", True, False)
+        ToolStripMenuItem_SzukajOdPoczatku.Checked = IIf(Rejestr_Odczytaj(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "Szukaj_Od_Poczatku") = "True", True, False)
         ' Unknown or empty codes fall to Polish. The value is written back, and the search it
         ' triggers returns at once because the code box is still empty.
         Ustaw_Jezyk(Rejestr_Odczytaj(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "Jezyk"))
@@ -196,9 +196,9 @@ Public Class Form_Sprawdzarka_Stanow
             ' contains match: AB becomes 'AB%' or '%AB%'. Single quotes are doubled to keep the
             ' literal intact. The date text is 19 characters, matching @Data nvarchar(19). When
             ' Zerowe is unchecked, @Dostepne is 1 and rows with zero availability are dropped.
-            DGV.DataSource = Tabela_Select(Wypelnij_DGV_select, "dbo.JK_Sprawdzarka_Stanow ('" & IIf(Not ToolStripMenuItem_SykajWTekscie.Checked, "%", "") & TextBox_KOD.Text.Trim.Replace("'", "''") & "%','" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', " & Jezyk & "," & _Procent & "," & IIf(Not ToolStripMenuItem_Zerowe.Checked, 1, 0) & ")", "", "", False)
+            DGV.DataSource = Tabela_Select(Wypelnij_DGV_select, "dbo.JK_Sprawdzarka_Stanow ('" & IIf(Not ToolStripMenuItem_SzukajOdPoczatku.Checked, "%", "") & TextBox_KOD.Text.Trim.Replace("'", "''") & "%','" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', " & Jezyk & "," & _Procent & "," & IIf(Not ToolStripMenuItem_Zerowe.Checked, 1, 0) & ")", "", "", False)
         Else
-            DGV.DataSource = Tabela_Select(Wypelnij_DGV_select, "dbo.JK_Sprawdzarka_Stanow2 ('" & IIf(Not ToolStripMenuItem_SykajWTekscie.Checked, "%", "") & TextBox_KOD.Text.Trim.Replace("'", "''") & "%','" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', " & Jezyk & "," & _Procent & "," & IIf(Not ToolStripMenuItem_Zerowe.Checked, 1, 0) & ",'" & Replace(Logowanie_ParamT_1 & "", "'", "''") & "' )", "", "", False)
+            DGV.DataSource = Tabela_Select(Wypelnij_DGV_select, "dbo.JK_Sprawdzarka_Stanow2 ('" & IIf(Not ToolStripMenuItem_SzukajOdPoczatku.Checked, "%", "") & TextBox_KOD.Text.Trim.Replace("'", "''") & "%','" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', " & Jezyk & "," & _Procent & "," & IIf(Not ToolStripMenuItem_Zerowe.Checked, 1, 0) & ",'" & Replace(Logowanie_ParamT_1 & "", "'", "''") & "' )", "", "", False)
         End If
         JK_Progres_Ukryj(Progres)
         Progres.Dispose()
@@ -353,9 +353,9 @@ Public Class Form_Sprawdzarka_Stanow
         Rejestr_Zapisz(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "TopMost", ToolStripMenuItem_TopMost.Checked)
     End Sub
 
-    Private Sub ToolStripMenuItem_SykajWTekscie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_SykajWTekscie.Click
+    Private Sub ToolStripMenuItem_SzukajOdPoczatku_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_SzukajOdPoczatku.Click
         If _Load = True Then Exit Sub
-        Rejestr_Zapisz(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "Szukaj_Od_Poczatku", ToolStripMenuItem_SykajWTekscie.Checked)
+        Rejestr_Zapisz(Microsoft.Win32.RegistryHive.CurrentUser, "GarlaTo\" & My.Application.Info.AssemblyName, "Szukaj_Od_Poczatku", ToolStripMenuItem_SzukajOdPoczatku.Checked)
         Wypelnij_DGV()
     End Sub
 
@@ -406,7 +406,7 @@ Public Class Form_Sprawdzarka_Stanow
                 Label_Pokaz.Text = My.Resources.DE_Pokaz
                 ToolStripMenuItem_Zerowe.Text = My.Resources.DE_Menu_Zerowe
                 ToolStripMenuItem_TopMost.Text = My.Resources.DE_Menu_Top
-                ToolStripMenuItem_SykajWTekscie.Text = My.Resources.DE_Menu_Szukaj
+                ToolStripMenuItem_SzukajOdPoczatku.Text = My.Resources.DE_Menu_Szukaj
                 ToolStripMenuItem_Haslo.Text = My.Resources.DE_Menu_Haslo
                 ToolStripMenuItem_AutoSzukanie.Text = My.Resources.DE_Menu_A_Szukanie
                 ToolStripMenuItem_Polski.Checked = False
@@ -427,7 +427,7 @@ Public Class Form_Sprawdzarka_Stanow
                 Label_Pokaz.Text = My.Resources.US_Pokaz
                 ToolStripMenuItem_Zerowe.Text = My.Resources.US_Menu_Zerowe
                 ToolStripMenuItem_TopMost.Text = My.Resources.US_Menu_Top
-                ToolStripMenuItem_SykajWTekscie.Text = My.Resources.US_Menu_Szukaj
+                ToolStripMenuItem_SzukajOdPoczatku.Text = My.Resources.US_Menu_Szukaj
                 ToolStripMenuItem_Haslo.Text = My.Resources.US_Menu_Haslo
                 ToolStripMenuItem_AutoSzukanie.Text = My.Resources.US_Menu_A_Szukanie
                 ToolStripMenuItem_Polski.Checked = False
@@ -448,7 +448,7 @@ Public Class Form_Sprawdzarka_Stanow
                 Label_Pokaz.Text = My.Resources.RU_Pokaz
                 ToolStripMenuItem_Zerowe.Text = My.Resources.RU_Menu_Zerowe
                 ToolStripMenuItem_TopMost.Text = My.Resources.RU_Menu_Top
-                ToolStripMenuItem_SykajWTekscie.Text = My.Resources.RU_Menu_Szukaj
+                ToolStripMenuItem_SzukajOdPoczatku.Text = My.Resources.RU_Menu_Szukaj
                 ToolStripMenuItem_Haslo.Text = My.Resources.RU_Menu_Haslo
                 ToolStripMenuItem_AutoSzukanie.Text = My.Resources.RU_Menu_A_Szukanie
                 ToolStripMenuItem_Polski.Checked = False
@@ -469,7 +469,7 @@ Public Class Form_Sprawdzarka_Stanow
                 Label_Pokaz.Text = My.Resources.PL_Pokaz
                 ToolStripMenuItem_Zerowe.Text = My.Resources.PL_Menu_Zerowe
                 ToolStripMenuItem_TopMost.Text = My.Resources.PL_Menu_Top
-                ToolStripMenuItem_SykajWTekscie.Text = My.Resources.PL_Menu_Szukaj
+                ToolStripMenuItem_SzukajOdPoczatku.Text = My.Resources.PL_Menu_Szukaj
                 ToolStripMenuItem_Haslo.Text = My.Resources.PL_Menu_Haslo
                 ToolStripMenuItem_AutoSzukanie.Text = My.Resources.PL_Menu_A_Szukanie
                 ToolStripMenuItem_Polski.Checked = True

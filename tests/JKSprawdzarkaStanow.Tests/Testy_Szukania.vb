@@ -67,14 +67,14 @@ Public Class Testy_Szukania
         Assert.Equal({"MAG1", "MAG2"}, Kolumna(F, "DGV_Magazyn"))
         Assert.Equal({"7", "0"}, Kolumna(F, "DGV_Dostepne"))
         F.TextBox_KOD.Text = "OTEK"
-        F.ToolStripMenuItem_SykajWTekscie.PerformClick()
+        F.ToolStripMenuItem_SzukajOdPoczatku.PerformClick()
         Assert.Empty(Kolumna(F, "DGV_KOD"))
         F.ToolStripMenuItem_AutoSzukanie.PerformClick()
         F.ToolStripMenuItem_TopMost.PerformClick()
         Assert.True(F.TopMost)
         F.Dispose()
         Dim F2 = Uruchom()
-        Assert.True(F2.ToolStripMenuItem_Zerowe.Checked And F2.ToolStripMenuItem_SykajWTekscie.Checked And F2.ToolStripMenuItem_AutoSzukanie.Checked)
+        Assert.True(F2.ToolStripMenuItem_Zerowe.Checked And F2.ToolStripMenuItem_SzukajOdPoczatku.Checked And F2.ToolStripMenuItem_AutoSzukanie.Checked)
         Assert.True(F2.ToolStripMenuItem_TopMost.Checked)
         Assert.True(F2.TopMost)
     End Sub
