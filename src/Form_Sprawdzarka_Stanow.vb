@@ -119,7 +119,7 @@ Public Class Form_Sprawdzarka_Stanow
     End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Szukaj.Click
+    Private Sub Button_Szukaj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Szukaj.Click
         Wypelnij_DGV()
     End Sub
 
@@ -363,7 +363,7 @@ Public Class Form_Sprawdzarka_Stanow
     ''' The timer stops itself, so each pause in typing gives at most one search, and only with auto
     ''' search on.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Opoznienie_Szukania.Tick
+    Private Sub Timer_Opoznienie_Szukania_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Opoznienie_Szukania.Tick
         Timer_Opoznienie_Szukania.Enabled = False
         If TextBox_KOD.Text <> "" And ToolStripMenuItem_AutoSzukanie.Checked = True Then Wypelnij_DGV()
     End Sub
