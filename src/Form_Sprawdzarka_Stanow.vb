@@ -125,7 +125,7 @@ Public Class Form_Sprawdzarka_Stanow
 
     Private Sub TextBox_KOD_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox_KOD.KeyPress
         ' Enter searches immediately, whether or not auto search is on.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Wypelnij_DGV()
         End If
 

@@ -52,7 +52,7 @@ Public Class Testy_Szukania
     End Sub
 
     Private Shared Sub Wcisnij_Enter(ByVal F As Form_Sprawdzarka_Stanow)
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.TextBox_KOD, {New KeyPressEventArgs(Chr(13))})
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.TextBox_KOD, {New KeyPressEventArgs(ControlChars.Cr)})
     End Sub
 
     <Fact>
